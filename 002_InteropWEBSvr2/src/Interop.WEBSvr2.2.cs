@@ -1,0 +1,537 @@
+namespace Interop.WEBSvr2 {
+    using System.Reflection;
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// DispInterface IServer
+    /// </summary>
+    [TypeLibType(((short)(4304)))]
+    [Guid("E185D654-B192-11D4-99AE-0008C724300C")]
+    [ComImport()]
+    public interface IServer {
+
+        /// <summary>
+        /// DISPID: 0x6000000a
+        /// </summary>
+        [DispId(1610743818)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        string URLEncode([In()] [MarshalAs(UnmanagedType.BStr)] string EncodeString);
+
+        /// <summary>
+        /// DISPID: 0x6000000d
+        /// </summary>
+        [DispId(1610743821)]
+        void SetCallback(
+            [In()] int CallbackFn, 
+            [In()] int CallbackParam);
+
+        /// <summary>
+        /// DISPID: 0x60000006
+        /// </summary>
+        [DispId(1610743814)]
+        bool StartServer();
+
+        /// <summary>
+        /// DISPID: 0x60000007
+        /// </summary>
+        [DispId(1610743815)]
+        bool StopServer();
+
+        /// <summary>
+        /// DISPID: 0x60000017
+        /// </summary>
+        [DispId(1610743831)]
+        bool InitComponent([In()] [MarshalAs(UnmanagedType.BStr)] string LicenseKey);
+
+        /// <summary>
+        /// DISPID: 0x60000016
+        /// </summary>
+        [DispId(1610743830)]
+        bool AddASPObject(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string ScriptingName, 
+            [In()] [MarshalAs(UnmanagedType.IDispatch)] object ObjectInstance);
+
+        /// <summary>
+        /// DISPID: 0x6000001a
+        /// </summary>
+        [DispId(1610743834)]
+        void ExecuteASPPage_FromFile(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string FileName, 
+            [In()] [MarshalAs(UnmanagedType.IDispatch)] object RequestObject, 
+            [In()] [MarshalAs(UnmanagedType.IDispatch)] object ResponseObject);
+
+        /// <summary>
+        /// DISPID: 0x6000001c
+        /// </summary>
+        [DispId(1610743836)]
+        void SetIncludeCallback(
+            [In()] int CallbackFn, 
+            [In()] int CallbackParam);
+
+        /// <summary>
+        /// DISPID: 0x60000020
+        /// </summary>
+        [DispId(1610743840)]
+        bool InitSSL(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string PrivateKeyFile, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string CertificateFile, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string PrivatePassword);
+
+        /// <summary>
+        /// DISPID: 0x60000025
+        /// </summary>
+        [DispId(1610743845)]
+        void SetEventHandler([In()] [MarshalAs(UnmanagedType.IDispatch)] object EventHandler);
+
+        /// <summary>
+        /// DISPID: 0x60000000
+        /// </summary>
+        [DispId(1610743808)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        string MapVirtualPath([In()] [MarshalAs(UnmanagedType.BStr)] string InPath);
+
+        /// <summary>
+        /// DISPID: 0x6000002b
+        /// </summary>
+        [DispId(1610743851)]
+        void AddVirtualDir(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string VirtualDir, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string RealDir);
+
+        /// <summary>
+        /// DISPID: 0x6000002e
+        /// </summary>
+        [DispId(1610743854)]
+        void SetThreadCallback(
+            [In()] int CallbackAddress, 
+            [In()] int CallbackParam);
+
+        /// <summary>
+        /// DISPID: 0x60000030
+        /// </summary>
+        [DispId(1610743856)]
+        bool SaveConfig([In()] [MarshalAs(UnmanagedType.BStr)] string Location);
+
+        /// <summary>
+        /// DISPID: 0x60000031
+        /// </summary>
+        [DispId(1610743857)]
+        bool LoadConfig([In()] [MarshalAs(UnmanagedType.BStr)] string Location);
+
+        /// <summary>
+        /// DISPID: 0x60000032
+        /// </summary>
+        [DispId(1610743858)]
+        [return: MarshalAs(UnmanagedType.Interface)]
+        Collection MIMETypes();
+    }
+
+    /// <summary>
+    /// DispInterface ITextParser
+    /// </summary>
+    [Guid("E185D663-B192-11D4-99AE-0008C724300C")]
+    [TypeLibType(((short)(4304)))]
+    [DefaultMember("SetParseCallback")]
+    [ComImport()]
+    public interface ITextParser {
+
+        /// <summary>
+        /// DISPID: 0x60000004
+        /// </summary>
+        [DispId(1610743812)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        string ParseFile([In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
+
+        /// <summary>
+        /// DISPID: 0x60000005
+        /// </summary>
+        [DispId(1610743813)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        string ParseString([In()] [MarshalAs(UnmanagedType.BStr)] string InputString);
+
+        /// <summary>
+        /// DISPID: 0x00000000
+        /// </summary>
+        [DispId(0)]
+        void SetParseCallback(
+            [In()] int CallbackFn, 
+            [In()] int CallbackParam);
+    }
+
+    /// <summary>
+    /// Class Item
+    /// </summary>
+    [Guid("E185D65F-B192-11D4-99AE-0008C724300C")]
+    [TypeLibType(((short)(2)))]
+    [ClassInterface(((short)(0)))]
+    [ComImport()]
+    public class ItemClass : IItem, Item, System.Collections.IEnumerable {
+
+        /// <summary>
+        /// DISPID: 0xfffffffc
+        /// </summary>
+        [DispId(-4)]
+        [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
+        public virtual extern System.Collections.IEnumerator GetEnumerator();
+
+        /// <summary>
+        /// DISPID: 0x60000007
+        /// </summary>
+        [DispId(1610743815)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        public virtual extern string get_Key(
+            [In(), Optional()] [MarshalAs(UnmanagedType.Struct)] object Index);
+
+        /// <summary>
+        /// DISPID: 0x60000007
+        /// </summary>
+        [DispId(1610743815)]
+        public virtual extern void set_Key(
+            [In(), Optional()] [MarshalAs(UnmanagedType.Struct)] object Index, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string outValue);
+
+        /// <summary>
+        /// DISPID: 0x60000006
+        /// </summary>
+        [DispId(1610743814)]
+        [return: MarshalAs(UnmanagedType.Struct)]
+        public virtual extern object get_Item(
+            [In(), Optional()] [MarshalAs(UnmanagedType.Struct)] object Index);
+
+        /// <summary>
+        /// DISPID: 0x60000006
+        /// </summary>
+        [DispId(1610743814)]
+        public virtual extern void set_Item(
+            [In(), Optional()] [MarshalAs(UnmanagedType.Struct)] object Index, 
+            [In()] [MarshalAs(UnmanagedType.Struct)] object outValue);
+    }
+
+    /// <summary>
+    /// Class PNGCapturer
+    /// </summary>
+    [DefaultMember("Value")]
+    [Guid("76000297-9925-4CBB-A36B-ABC3235004C3")]
+    [TypeLibType(((short)(2)))]
+    [ClassInterface(((short)(0)))]
+    [ComImport()]
+    public class PNGCapturerClass : IPNGCapturer, PNGCapturer {
+
+        /// <summary>
+        /// DISPID: 0x60000003
+        /// </summary>
+        [DispId(1610743811)]
+        public virtual extern bool Init(
+            [In()] int WindowHandle, 
+            [In()] int PictWidth, 
+            [In()] int PictHeight);
+
+        /// <summary>
+        /// DISPID: 0x60000008
+        /// </summary>
+        [DispId(1610743816)]
+        public virtual extern void ReleaseMemory();
+
+        /// <summary>
+        /// DISPID: 0x60000009
+        /// </summary>
+        [DispId(1610743817)]
+        public virtual extern bool Form2PNG([In()] int WindowHandle);
+
+        /// <summary>
+        /// DISPID: 0x6000000a
+        /// </summary>
+        [DispId(1610743818)]
+        public virtual extern void RefreshInvisibleControl(
+            [In()] [MarshalAs(UnmanagedType.IDispatch)] object ControlObject, 
+            [In()] int ParentLeft, 
+            [In()] int ParentTop, 
+            [In()] int ParentWidth, 
+            [In()] int ParentHeight);
+
+        /// <summary>
+        /// DISPID: 0x6000000c
+        /// </summary>
+        [DispId(1610743820)]
+        public virtual extern bool MemDC2PNG();
+
+        /// <summary>
+        /// DISPID: 0x6000000f
+        /// </summary>
+        [DispId(1610743823)]
+        public virtual extern bool Pct2Png([In()] [MarshalAs(UnmanagedType.IDispatch)] object Pict);
+    }
+
+    /// <summary>
+    /// Class Request
+    /// </summary>
+    [Guid("E185D659-B192-11D4-99AE-0008C724300C")]
+    [TypeLibType(((short)(2)))]
+    [ClassInterface(((short)(0)))]
+    [ComImport()]
+    public class RequestClass : IRequest, Request {
+
+        /// <summary>
+        /// DISPID: 0x60000016
+        /// </summary>
+        [DispId(1610743830)]
+        [return: MarshalAs(UnmanagedType.Struct)]
+        public virtual extern object BinaryRead([In()] int Count);
+
+        /// <summary>
+        /// DISPID: 0x6000001b
+        /// </summary>
+        [DispId(1610743835)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        public virtual extern string MapPath([In()] [MarshalAs(UnmanagedType.BStr)] string InPath);
+    }
+
+    /// <summary>
+    /// Class Response
+    /// </summary>
+    [DefaultMember("Write")]
+    [Guid("E185D656-B192-11D4-99AE-0008C724300C")]
+    [TypeLibType(((short)(2)))]
+    [ClassInterface(((short)(0)))]
+    [ComImport()]
+    public class ResponseClass : IResponse, Response {
+
+        /// <summary>
+        /// DISPID: 0x00000000
+        /// </summary>
+        [DispId(0)]
+        public virtual extern void Write([In()] [MarshalAs(UnmanagedType.Struct)] object Content);
+
+        /// <summary>
+        /// DISPID: 0x60000001
+        /// </summary>
+        [DispId(1610743809)]
+        public virtual extern void WriteFile([In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
+
+        /// <summary>
+        /// DISPID: 0x60000002
+        /// </summary>
+        [DispId(1610743810)]
+        public virtual extern void Flush();
+
+        /// <summary>
+        /// DISPID: 0x60000003
+        /// </summary>
+        [DispId(1610743811)]
+        public virtual extern void WriteImageFile([In()] [MarshalAs(UnmanagedType.BStr)] string ImageFileName);
+
+        /// <summary>
+        /// DISPID: 0x6000000e
+        /// </summary>
+        [DispId(1610743822)]
+        public virtual extern void Redirect([In()] [MarshalAs(UnmanagedType.BStr)] string NewPage);
+
+        /// <summary>
+        /// DISPID: 0x6000000f
+        /// </summary>
+        [DispId(1610743823)]
+        public virtual extern void WriteMemBytes(
+            [In()] int MemoryPtr, 
+            [In()] int MemorySize);
+
+        /// <summary>
+        /// DISPID: 0x60000011
+        /// </summary>
+        [DispId(1610743825)]
+        public virtual extern void AddCookie(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string Name, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string Value, 
+            [In()] int Expires, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string Path, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string Domain);
+
+        /// <summary>
+        /// DISPID: 0x60000020
+        /// </summary>
+        [DispId(1610743840)]
+        public virtual extern void AddHeader(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string Name, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string Value);
+
+        /// <summary>
+        /// DISPID: 0x60000014
+        /// </summary>
+        [DispId(1610743828)]
+        public virtual extern void AppendToLog([In()] [MarshalAs(UnmanagedType.BStr)] string Data);
+
+        /// <summary>
+        /// DISPID: 0x60000021
+        /// </summary>
+        [DispId(1610743841)]
+        public virtual extern void BinaryWrite([In()] [MarshalAs(UnmanagedType.Struct)] object Data);
+
+        /// <summary>
+        /// DISPID: 0x60000016
+        /// </summary>
+        [DispId(1610743830)]
+        public virtual extern void Clear();
+
+        /// <summary>
+        /// DISPID: 0x60000017
+        /// </summary>
+        [DispId(1610743831)]
+        public virtual extern void End();
+
+        /// <summary>
+        /// DISPID: 0x60000026
+        /// </summary>
+        [DispId(1610743846)]
+        public virtual extern void WritePart(
+            [In()] int StartIndex, 
+            [In()] int EndIndex);
+
+        /// <summary>
+        /// DISPID: 0x60000028
+        /// </summary>
+        [DispId(1610743848)]
+        public virtual extern void WriteFileEx(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string FileName, 
+            [In()] int Offset, 
+            [In()] int Length);
+
+        /// <summary>
+        /// DISPID: 0x60000029
+        /// </summary>
+        [DispId(1610743849)]
+        public virtual extern void WriteEx(
+            [In()] [MarshalAs(UnmanagedType.Struct)] object Content, 
+            [In()] int MaxLen);
+
+        /// <summary>
+        /// DISPID: 0x6000002a
+        /// </summary>
+        [DispId(1610743850)]
+        public virtual extern void ReserveSpace([In()] int ResponseSpace);
+    }
+
+    /// <summary>
+    /// Class Server
+    /// </summary>
+    [Guid("E185D653-B192-11D4-99AE-0008C724300C")]
+    [TypeLibType(((short)(2)))]
+    [ClassInterface(((short)(0)))]
+    [ComSourceInterfaces("Interop.WEBSvr2.DServer_events\0\0")]
+    [ComImport()]
+    public class ServerClass : IServer, Server, DServer_events_Event {
+
+        /// <summary>
+        /// DISPID: 0x6000000a
+        /// </summary>
+        [DispId(1610743818)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        public virtual extern string URLEncode([In()] [MarshalAs(UnmanagedType.BStr)] string EncodeString);
+
+        /// <summary>
+        /// DISPID: 0x6000000d
+        /// </summary>
+        [DispId(1610743821)]
+        public virtual extern void SetCallback(
+            [In()] int CallbackFn, 
+            [In()] int CallbackParam);
+
+        /// <summary>
+        /// DISPID: 0x60000006
+        /// </summary>
+        [DispId(1610743814)]
+        public virtual extern bool StartServer();
+
+        /// <summary>
+        /// DISPID: 0x60000007
+        /// </summary>
+        [DispId(1610743815)]
+        public virtual extern bool StopServer();
+
+        /// <summary>
+        /// DISPID: 0x60000017
+        /// </summary>
+        [DispId(1610743831)]
+        public virtual extern bool InitComponent([In()] [MarshalAs(UnmanagedType.BStr)] string LicenseKey);
+
+        /// <summary>
+        /// DISPID: 0x60000016
+        /// </summary>
+        [DispId(1610743830)]
+        public virtual extern bool AddASPObject(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string ScriptingName, 
+            [In()] [MarshalAs(UnmanagedType.IDispatch)] object ObjectInstance);
+
+        /// <summary>
+        /// DISPID: 0x6000001a
+        /// </summary>
+        [DispId(1610743834)]
+        public virtual extern void ExecuteASPPage_FromFile(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string FileName, 
+            [In()] [MarshalAs(UnmanagedType.IDispatch)] object RequestObject, 
+            [In()] [MarshalAs(UnmanagedType.IDispatch)] object ResponseObject);
+
+        /// <summary>
+        /// DISPID: 0x6000001c
+        /// </summary>
+        [DispId(1610743836)]
+        public virtual extern void SetIncludeCallback(
+            [In()] int CallbackFn, 
+            [In()] int CallbackParam);
+
+        /// <summary>
+        /// DISPID: 0x60000020
+        /// </summary>
+        [DispId(1610743840)]
+        public virtual extern bool InitSSL(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string PrivateKeyFile, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string CertificateFile, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string PrivatePassword);
+
+        /// <summary>
+        /// DISPID: 0x60000025
+        /// </summary>
+        [DispId(1610743845)]
+        public virtual extern void SetEventHandler([In()] [MarshalAs(UnmanagedType.IDispatch)] object EventHandler);
+
+        /// <summary>
+        /// DISPID: 0x60000000
+        /// </summary>
+        [DispId(1610743808)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        public virtual extern string MapVirtualPath([In()] [MarshalAs(UnmanagedType.BStr)] string InPath);
+
+        /// <summary>
+        /// DISPID: 0x6000002b
+        /// </summary>
+        [DispId(1610743851)]
+        public virtual extern void AddVirtualDir(
+            [In()] [MarshalAs(UnmanagedType.BStr)] string VirtualDir, 
+            [In()] [MarshalAs(UnmanagedType.BStr)] string RealDir);
+
+        /// <summary>
+        /// DISPID: 0x6000002e
+        /// </summary>
+        [DispId(1610743854)]
+        public virtual extern void SetThreadCallback(
+            [In()] int CallbackAddress, 
+            [In()] int CallbackParam);
+
+        /// <summary>
+        /// DISPID: 0x60000030
+        /// </summary>
+        [DispId(1610743856)]
+        public virtual extern bool SaveConfig([In()] [MarshalAs(UnmanagedType.BStr)] string Location);
+
+        /// <summary>
+        /// DISPID: 0x60000031
+        /// </summary>
+        [DispId(1610743857)]
+        public virtual extern bool LoadConfig([In()] [MarshalAs(UnmanagedType.BStr)] string Location);
+
+        /// <summary>
+        /// DISPID: 0x60000032
+        /// </summary>
+        [DispId(1610743858)]
+        [return: MarshalAs(UnmanagedType.Interface)]
+        public virtual extern Collection MIMETypes();
+    }
+}
