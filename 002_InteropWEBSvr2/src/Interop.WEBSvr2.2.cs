@@ -124,6 +124,18 @@ namespace Interop.WEBSvr2 {
         [DispId(1610743858)]
         [return: MarshalAs(UnmanagedType.Interface)]
         Collection MIMETypes();
+
+        /// <summary>
+        /// DISPID: 0x60000033
+        /// </summary>
+        [DispId(1610743859)]
+        int Port { get; }
+
+        /// <summary>
+        /// DISPID: 0x60000034
+        /// </summary>
+        [DispId(1610743860)]
+        string DefaultDirectory { get; }
     }
 
     /// <summary>
@@ -156,6 +168,15 @@ namespace Interop.WEBSvr2 {
         void SetParseCallback(
             [In()] int CallbackFn, 
             [In()] int CallbackParam);
+    }
+
+    /// <summary>
+    /// CoClass interface Item
+    /// </summary>
+    [Guid("E185D660-B192-11D4-99AE-0008C724300C")]
+    [CoClass(typeof(ItemClass))]
+    [ComImport()]
+    public interface Item : IItem {
     }
 
     /// <summary>
@@ -205,6 +226,15 @@ namespace Interop.WEBSvr2 {
         public virtual extern void set_Item(
             [In(), Optional()] [MarshalAs(UnmanagedType.Struct)] object Index, 
             [In()] [MarshalAs(UnmanagedType.Struct)] object outValue);
+    }
+
+    /// <summary>
+    /// CoClass interface PNGCapturer
+    /// </summary>
+    [Guid("A0A563DF-30A7-472A-A9C1-282FE4E24524")]
+    [CoClass(typeof(PNGCapturerClass))]
+    [ComImport()]
+    public interface PNGCapturer : IPNGCapturer {
     }
 
     /// <summary>
@@ -263,6 +293,15 @@ namespace Interop.WEBSvr2 {
     }
 
     /// <summary>
+    /// CoClass interface Request
+    /// </summary>
+    [Guid("E185D65A-B192-11D4-99AE-0008C724300C")]
+    [CoClass(typeof(RequestClass))]
+    [ComImport()]
+    public interface Request : IRequest {
+    }
+
+    /// <summary>
     /// Class Request
     /// </summary>
     [Guid("E185D659-B192-11D4-99AE-0008C724300C")]
@@ -284,6 +323,46 @@ namespace Interop.WEBSvr2 {
         [DispId(1610743835)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string MapPath([In()] [MarshalAs(UnmanagedType.BStr)] string InPath);
+
+        /// <summary>
+        /// DISPID: 0x6000001c
+        /// </summary>
+        [DispId(1610743836)]
+        public virtual extern string RequestType { get; }
+
+        /// <summary>
+        /// DISPID: 0x6000001d
+        /// </summary>
+        [DispId(1610743837)]
+        public virtual extern string RequestPage { get; }
+
+        /// <summary>
+        /// DISPID: 0x6000001e
+        /// </summary>
+        [DispId(1610743838)]
+        public virtual extern string Body { get; }
+
+        /// <summary>
+        /// DISPID: 0x6000001f
+        /// </summary>
+        [DispId(1610743839)]
+        public virtual extern string DefaultResponseFile { get; }
+
+        /// <summary>
+        /// DISPID: 0x60000020
+        /// </summary>
+        [DispId(1610743840)]
+        [return: MarshalAs(UnmanagedType.Struct)]
+        public virtual extern object ServerVariables([In()] [MarshalAs(UnmanagedType.BStr)] string Name);
+    }
+
+    /// <summary>
+    /// CoClass interface Response
+    /// </summary>
+    [Guid("E185D657-B192-11D4-99AE-0008C724300C")]
+    [CoClass(typeof(ResponseClass))]
+    [ComImport()]
+    public interface Response : IResponse {
     }
 
     /// <summary>
@@ -407,6 +486,45 @@ namespace Interop.WEBSvr2 {
         /// </summary>
         [DispId(1610743850)]
         public virtual extern void ReserveSpace([In()] int ResponseSpace);
+
+        /// <summary>
+        /// DISPID: 0x6000002b
+        /// </summary>
+        [DispId(1610743851)]
+        public virtual extern short Code { get; set; }
+
+        /// <summary>
+        /// DISPID: 0x6000002c
+        /// </summary>
+        [DispId(1610743852)]
+        public virtual extern string ContentType { get; set; }
+
+        /// <summary>
+        /// DISPID: 0x6000002d
+        /// </summary>
+        [DispId(1610743853)]
+        public virtual extern string CacheControl { get; set; }
+
+        /// <summary>
+        /// DISPID: 0x6000002e
+        /// </summary>
+        [DispId(1610743854)]
+        public virtual extern bool KeepConnection { get; set; }
+
+        /// <summary>
+        /// DISPID: 0x6000002f
+        /// </summary>
+        [DispId(1610743855)]
+        public virtual extern bool CancelDefaultProcessing { get; set; }
+    }
+
+    /// <summary>
+    /// CoClass interface Server
+    /// </summary>
+    [Guid("E185D654-B192-11D4-99AE-0008C724300C")]
+    [CoClass(typeof(ServerClass))]
+    [ComImport()]
+    public interface Server : IServer, DServer_events_Event {
     }
 
     /// <summary>
@@ -533,5 +651,29 @@ namespace Interop.WEBSvr2 {
         [DispId(1610743858)]
         [return: MarshalAs(UnmanagedType.Interface)]
         public virtual extern Collection MIMETypes();
+
+        /// <summary>
+        /// DISPID: 0x60000033
+        /// </summary>
+        [DispId(1610743859)]
+        public virtual extern int Port { get; }
+
+        /// <summary>
+        /// DISPID: 0x60000034
+        /// </summary>
+        [DispId(1610743860)]
+        public virtual extern string DefaultDirectory { get; }
+
+        /// <summary>
+        /// DISPID: 0x60000004
+        /// </summary>
+        [DispId(1610612740)]
+        public virtual extern event DServer_events_PageRequestedEventHandler PageRequested;
+
+        /// <summary>
+        /// DISPID: 0x60000001
+        /// </summary>
+        [DispId(1610612737)]
+        public virtual extern event DServer_events_DebugASPPageEventHandler DebugASPPage;
     }
 }

@@ -36,9 +36,11 @@ namespace Interop.WEBSvr2
     [ComVisible(false)]
     [Guid("E185D663-B192-11D4-99AE-0008C724300C")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [ComEventInterface(typeof(DTextParser_events), typeof(DTextParser_events_EventProvider))]
     public interface DTextParser_events_Event
     {
-        // No members
+        [DispId(0)]
+        event DTextParser_events_ParseEventHandler Parse;
     }
 
     /// <summary>
@@ -68,13 +70,8 @@ namespace Interop.WEBSvr2
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(0)]
         public virtual extern void SetParseCallback([In] int CallbackFn, [In] int CallbackParam);
-    }
 
-    [Guid("B6C8A8E4-9235-11D4-99AE-0008C724300C")]
-    [SuppressUnmanagedCodeSecurity]
-    [ComImport]
-    [TypeLibType(TypeLibTypeFlags.FDispatchable)]
-    public interface ITextParser
-    {
+        [DispId(0)]
+        public virtual extern event DTextParser_events_ParseEventHandler Parse;
     }
 }

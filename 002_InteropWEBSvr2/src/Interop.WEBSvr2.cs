@@ -195,6 +195,41 @@ namespace Interop.WEBSvr2
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)container;
 		}
 
+		event DServer_events_PageRequestedEventHandler DServer_events_Event.PageRequested
+		{
+			add { add_PageRequested(value); }
+			remove { remove_PageRequested(value); }
+		}
+
+		event DServer_events_DebugASPPageEventHandler DServer_events_Event.DebugASPPage
+		{
+			add { add_DebugASPPage(value); }
+			remove { remove_DebugASPPage(value); }
+		}
+
+		~DServer_events_EventProvider()
+		{
+			Monitor.Enter(this);
+			try
+			{
+				if (m_ConnectionPoint != null)
+				{
+					foreach (DServer_events_SinkHelper sink in m_aEventSinkHelpers)
+					{
+						m_ConnectionPoint.Unadvise(sink.m_dwCookie);
+					}
+					Marshal.ReleaseComObject(m_ConnectionPoint);
+				}
+			}
+			catch (Exception)
+			{
+			}
+			finally
+			{
+				Monitor.Exit(this);
+			}
+		}
+
 		public void Dispose()
 		{
 			// Dispose runs the class's Finalize through reflection, then suppresses the finalizer
@@ -304,11 +339,46 @@ namespace Interop.WEBSvr2
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)container;
 		}
 
+		event DTextParser_events_ParseEventHandler DTextParser_events_Event.Parse
+		{
+			add { add_Parse(value); }
+			remove { remove_Parse(value); }
+		}
+
+		~DTextParser_events_EventProvider()
+		{
+			Monitor.Enter(this);
+			try
+			{
+				if (m_ConnectionPoint != null)
+				{
+					foreach (DTextParser_events_SinkHelper sink in m_aEventSinkHelpers)
+					{
+						m_ConnectionPoint.Unadvise(sink.m_dwCookie);
+					}
+					Marshal.ReleaseComObject(m_ConnectionPoint);
+				}
+			}
+			catch (Exception)
+			{
+			}
+			finally
+			{
+				Monitor.Exit(this);
+			}
+		}
+
 		public void Dispose()
 		{
 			GetType().GetMethod("Finalize", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(this, null);
 			GC.SuppressFinalize(this);
 		}
+	}
+	[ComImport()]
+	[Guid("E185D669-B192-11D4-99AE-0008C724300C")]
+	[CoClass(typeof(CASPApplicationClass))]
+	public interface CASPApplication : ICASPApplication
+	{
 	}
 	[ComImport()]
 	[Guid("E185D668-B192-11D4-99AE-0008C724300C")]
@@ -331,6 +401,12 @@ namespace Interop.WEBSvr2
 		[SpecialName]
 		[DispId(0)]
 		public virtual extern void set_Value([In, MarshalAs(UnmanagedType.BStr)] string bstrKey, [In, MarshalAs(UnmanagedType.Struct)] object outValue);
+	}
+	[ComImport()]
+	[Guid("E185D666-B192-11D4-99AE-0008C724300C")]
+	[CoClass(typeof(CASPServerClass))]
+	public interface CASPServer : ICASPServer
+	{
 	}
 	[ComImport()]
 	[Guid("E185D665-B192-11D4-99AE-0008C724300C")]
@@ -360,6 +436,12 @@ namespace Interop.WEBSvr2
 		public virtual extern object CreateObject([In, MarshalAs(UnmanagedType.BStr)] string ProgID);
 	}
 	[ComImport()]
+	[Guid("E185D66F-B192-11D4-99AE-0008C724300C")]
+	[CoClass(typeof(CASPSessionClass))]
+	public interface CASPSession : ICASPSession
+	{
+	}
+	[ComImport()]
 	[Guid("E185D66E-B192-11D4-99AE-0008C724300C")]
 	[ClassInterface(ClassInterfaceType.None)]
 	[DefaultMember("Value")]
@@ -384,6 +466,12 @@ namespace Interop.WEBSvr2
 		public virtual extern void set_Value([In, MarshalAs(UnmanagedType.BStr)] string bstrIndex, [In, MarshalAs(UnmanagedType.Struct)] object outValue);
 	}
 	[ComImport()]
+	[Guid("E185D66C-B192-11D4-99AE-0008C724300C")]
+	[CoClass(typeof(CHTTPCookieClass))]
+	public interface CHTTPCookie : ICHTTPCookie
+	{
+	}
+	[ComImport()]
 	[Guid("E185D66B-B192-11D4-99AE-0008C724300C")]
 	[TypeLibType(TypeLibTypeFlags.FCanCreate)]
 	[ClassInterface(ClassInterfaceType.None)]
@@ -396,6 +484,12 @@ namespace Interop.WEBSvr2
 		[DispId(-4)]
 		[return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType = "System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
 		public virtual extern IEnumerator GetEnumerator();
+	}
+	[ComImport()]
+	[Guid("E185D65D-B192-11D4-99AE-0008C724300C")]
+	[CoClass(typeof(CollectionClass))]
+	public interface Collection : ICollection
+	{
 	}
 	[ComImport()]
 	[Guid("E185D65C-B192-11D4-99AE-0008C724300C")]
@@ -432,13 +526,9 @@ namespace Interop.WEBSvr2
 		void Parse([In] int StartMarkIndex, [In] int EndMarkIndex, [In, MarshalAs(UnmanagedType.BStr)] ref string MarkedString);
 	}
 	[ComVisible(false)]
-	[DefaultMember("Invoke")]
-	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	public delegate void DTextParser_events_ParseEventHandler([In] int StartMarkIndex, [In] int EndMarkIndex, [In, MarshalAs(UnmanagedType.BStr)] ref string MarkedString);
-	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[ComVisible(false)]
 	public delegate void DServer_events_DebugASPPageEventHandler([In, Out] ref bool outStartDebugger);
-	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[ComVisible(false)]
 	public delegate void DServer_events_PageRequestedEventHandler([In, MarshalAs(UnmanagedType.Interface)] Request RequestObject, [In, MarshalAs(UnmanagedType.Interface)] Response ResponseObject);
 	[ComImport()]
@@ -456,5 +546,15 @@ namespace Interop.WEBSvr2
 		[PreserveSig]
 		[DispId(1610612737)]
 		void DebugASPPage([In, Out] ref bool outStartDebugger);
+	}
+	[ComEventInterface(typeof(DServer_events), typeof(DServer_events_EventProvider))]
+	[TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
+	public interface DServer_events_Event
+	{
+		[DispId(1610612740)]
+		event DServer_events_PageRequestedEventHandler PageRequested;
+		[DispId(1610612737)]
+		event DServer_events_DebugASPPageEventHandler DebugASPPage;
 	}
 }
