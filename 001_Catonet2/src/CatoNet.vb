@@ -23,6 +23,10 @@ Public Class DotNETServer
 
     Dim m_parent As CCatonet
 
+    Public Sub New()
+        AddHandler AppDomain.CurrentDomain.DomainUnload, _onAppDomainUnload
+    End Sub
+
     Public Sub ProcessNetRequestEx(ByVal HttpVars As String, ByVal RawVars As String, ByVal RemoteURL As String, ByVal QueryString As String, ByVal RemoteHost As String, ByVal TheParent As CCatonet, ByVal ServerObject As Object, ByVal RequestObject As Object, ByVal ResponseObject As Object)
         Dim mstart, mend As Integer
         mstart = GetTickCount
@@ -278,10 +282,12 @@ Public Class DotNetRequest
 
     ''' <summary>
     ''' Marks the server's response so its default processing is cancelled once ASP.NET has
-    ''' finished writing.
+    ''' finished writing, then signals the request's wait event and tells the parent.
     ''' </summary>
     Public Overrides Sub EndOfRequest()
         m_response.CancelDefaultProcessing = True
+        SetEvent(m_waitEvent)
+        m_parent.SignalFinishRequest()
     End Sub
 
     ''' <summary>
