@@ -99,7 +99,8 @@ namespace Interop.WEBSvr2
 			try
 			{
 				// Count is read once; the loop breaks right after RemoveAt, so the shifted list is
-				// never indexed with a stale bound.
+				// never indexed with a stale bound. With no sink list there is nothing to remove.
+				if (m_aEventSinkHelpers == null) return;
 				int count = m_aEventSinkHelpers.Count;
 				for (int i = 0; i < count; i ++)
 				{
@@ -164,6 +165,7 @@ namespace Interop.WEBSvr2
 			{
 				// Same removal rule as remove_DebugASPPage: the first matching sink is taken out,
 				// and when it was the only one the connection point is released.
+				if (m_aEventSinkHelpers == null) return;
 				int count = m_aEventSinkHelpers.Count;
 				for (int i = 0; i < count; i ++)
 				{
@@ -307,7 +309,8 @@ namespace Interop.WEBSvr2
 			Monitor.Enter(this);
 			try
 			{
-				// If no handler was ever added, Init has not run and the list is null.
+				// If no handler was ever added, Init has not run and the list is null: nothing to remove.
+				if (m_aEventSinkHelpers == null) return;
 				int count = m_aEventSinkHelpers.Count;
 				for (int i = 0; i < count; i ++)
 				{

@@ -87,6 +87,17 @@ public class EventProviderTests
     }
 
     [Fact]
+    public void RemovingAHandlerBeforeAnyIsAddedDoesNothing()
+    {
+        var events = Events<DServer_events_Event>();
+        events.PageRequested -= (rq, rs) => { };
+        events.DebugASPPage -= (ref bool start) => { };
+        Events<DTextParser_events_Event>().Parse -= (int start, int end, ref string marked) => { };
+
+        Assert.Empty(server.Sinks);
+    }
+
+    [Fact]
     public void ParseHandlerReplacesTheMarkedString()
     {
         Events<DTextParser_events_Event>().Parse += (int start, int end, ref string marked) => marked = marked.ToUpper() + start + end;
