@@ -43,6 +43,7 @@ Public Class DotNETServer
             HttpRuntime.ProcessRequest(SimpleHostRequest)
         Catch ex As AppDomainUnloadedException
             SimpleHostRequest = New DotNetRequest
+            Throw
         End Try
         mend = GetTickCount
         If SimpleHostRequest IsNot Nothing Then SimpleHostRequest.TTrace("====> Complete request finish in " & (mend - mstart) & " millisecs")
@@ -64,12 +65,14 @@ Public Class DotNETServer
             m_end = False
             HttpRuntime.ProcessRequest(SimpleHostRequest)
             ' -1 is INFINITE: this thread blocks until lWaitEvent is signaled. CloseHandle
-            ' sits after the Try so it also runs when the unload exception is caught.
+            ' sits in Finally so it also runs when an exception leaves the Try.
             WaitForSingleObject(lWaitEvent, -1)
         Catch ex As AppDomainUnloadedException
             SimpleHostRequest = New DotNetRequest
+            Throw
+        Finally
+            CloseHandle(lWaitEvent)
         End Try
-        CloseHandle(lWaitEvent)
         mend = GetTickCount
         If SimpleHostRequest IsNot Nothing Then SimpleHostRequest.TTrace("====> Complete request finish in " & (mend - mstart) & " millisecs")
     End Sub
