@@ -42,7 +42,6 @@ Public Class DotNETServer
             m_end = False
             HttpRuntime.ProcessRequest(SimpleHostRequest)
         Catch ex As AppDomainUnloadedException
-            SimpleHostRequest = New DotNetRequest
             Throw
         End Try
         mend = GetTickCount
@@ -68,7 +67,6 @@ Public Class DotNETServer
             ' sits in Finally so it also runs when an exception leaves the Try.
             WaitForSingleObject(lWaitEvent, -1)
         Catch ex As AppDomainUnloadedException
-            SimpleHostRequest = New DotNetRequest
             Throw
         Finally
             CloseHandle(lWaitEvent)
