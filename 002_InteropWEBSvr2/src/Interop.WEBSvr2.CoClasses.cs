@@ -5,7 +5,7 @@ namespace Interop.WEBSvr2 {
     /// <summary>
     /// DispInterface IServer
     /// </summary>
-    [TypeLibType(((short)(4304)))]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     [Guid("E185D654-B192-11D4-99AE-0008C724300C")]
     [ComImport()]
     public interface IServer {
@@ -142,7 +142,7 @@ namespace Interop.WEBSvr2 {
     /// DispInterface ITextParser
     /// </summary>
     [Guid("E185D663-B192-11D4-99AE-0008C724300C")]
-    [TypeLibType(((short)(4304)))]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     [DefaultMember("SetParseCallback")]
     [ComImport()]
     public interface ITextParser {
@@ -183,8 +183,8 @@ namespace Interop.WEBSvr2 {
     /// Class Item
     /// </summary>
     [Guid("E185D65F-B192-11D4-99AE-0008C724300C")]
-    [TypeLibType(((short)(2)))]
-    [ClassInterface(((short)(0)))]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
+    [ClassInterface(ClassInterfaceType.None)]
     [ComImport()]
     public class ItemClass : IItem, Item, System.Collections.IEnumerable {
 
@@ -242,8 +242,8 @@ namespace Interop.WEBSvr2 {
     /// </summary>
     [DefaultMember("Value")]
     [Guid("76000297-9925-4CBB-A36B-ABC3235004C3")]
-    [TypeLibType(((short)(2)))]
-    [ClassInterface(((short)(0)))]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
+    [ClassInterface(ClassInterfaceType.None)]
     [ComImport()]
     public class PNGCapturerClass : IPNGCapturer, PNGCapturer {
 
@@ -305,8 +305,8 @@ namespace Interop.WEBSvr2 {
     /// Class Request
     /// </summary>
     [Guid("E185D659-B192-11D4-99AE-0008C724300C")]
-    [TypeLibType(((short)(2)))]
-    [ClassInterface(((short)(0)))]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
+    [ClassInterface(ClassInterfaceType.None)]
     [ComImport()]
     public class RequestClass : IRequest, Request {
 
@@ -370,8 +370,8 @@ namespace Interop.WEBSvr2 {
     /// </summary>
     [DefaultMember("Write")]
     [Guid("E185D656-B192-11D4-99AE-0008C724300C")]
-    [TypeLibType(((short)(2)))]
-    [ClassInterface(((short)(0)))]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
+    [ClassInterface(ClassInterfaceType.None)]
     [ComImport()]
     public class ResponseClass : IResponse, Response {
 
@@ -531,8 +531,8 @@ namespace Interop.WEBSvr2 {
     /// Class Server
     /// </summary>
     [Guid("E185D653-B192-11D4-99AE-0008C724300C")]
-    [TypeLibType(((short)(2)))]
-    [ClassInterface(((short)(0)))]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
+    [ClassInterface(ClassInterfaceType.None)]
     [ComSourceInterfaces("Interop.WEBSvr2.DServer_events\0\0")]
     [ComImport()]
     public class ServerClass : IServer, Server, DServer_events_Event {
