@@ -49,12 +49,10 @@ namespace Interop.WEBSvr2
 		private UCOMIConnectionPoint m_ConnectionPoint;
 		private void Init()
 		{
-			UCOMIConnectionPoint tmp;
 			// This GUID matches the DServer_events interface, so the connection point found here
 			// delivers PageRequested and DebugASPPage.
 			Guid guid = new Guid("{E185D655-B192-11D4-99AE-0008C724300C}");
-			m_ConnectionPointContainer.FindConnectionPoint(ref guid, out tmp);
-			m_ConnectionPoint = tmp;
+			m_ConnectionPointContainer.FindConnectionPoint(ref guid, out m_ConnectionPoint);
 
 			// The sink list is created together with the connection point and dropped with it in
 			// remove, so both are null or both are set.
@@ -78,10 +76,8 @@ namespace Interop.WEBSvr2
 				// therefore unadvises only that one sink, and the server calls each sink once per
 				// event.
 				DServer_events_SinkHelper sink = new DServer_events_SinkHelper();
-				int dwCookie;
-				m_ConnectionPoint.Advise(sink, out dwCookie);
 				// The cookie must be kept on the sink; remove_DebugASPPage passes it to Unadvise.
-				sink.m_dwCookie = dwCookie;
+				m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
 				// Combine with a null delegate returns the handler itself, so the sink's delegate
 				// equals the handler and Equals in remove finds it.
 				sink.m_DebugASPPageDelegate = (DServer_events_DebugASPPageEventHandler)System.Delegate.Combine(sink.m_DebugASPPageDelegate, handler);
@@ -144,9 +140,7 @@ namespace Interop.WEBSvr2
 					Init();
 				}
 				DServer_events_SinkHelper sink = new DServer_events_SinkHelper();
-				int dwCookie;
-				m_ConnectionPoint.Advise(sink, out dwCookie);
-				sink.m_dwCookie = dwCookie;
+				m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
 				// The handler is stored alone on a fresh sink; its DebugASPPage delegate stays
 				// null, so DebugASPPage calls to this sink do nothing.
 				sink.m_PageRequestedDelegate = (DServer_events_PageRequestedEventHandler)System.Delegate.Combine(sink.m_PageRequestedDelegate, handler);
@@ -270,12 +264,10 @@ namespace Interop.WEBSvr2
 		private UCOMIConnectionPoint m_ConnectionPoint;
 		private void Init()
 		{
-			UCOMIConnectionPoint tmp;
 			// This GUID matches the DTextParser_events interface, so the connection point found
 			// here delivers Parse.
 			Guid guid = new Guid("{E185D664-B192-11D4-99AE-0008C724300C}");
-			m_ConnectionPointContainer.FindConnectionPoint(ref guid, out tmp);
-			m_ConnectionPoint = tmp;
+			m_ConnectionPointContainer.FindConnectionPoint(ref guid, out m_ConnectionPoint);
 
 			m_aEventSinkHelpers = new ArrayList();
 		}
@@ -290,9 +282,7 @@ namespace Interop.WEBSvr2
 					Init();
 				}
 				DTextParser_events_SinkHelper sink = new DTextParser_events_SinkHelper();
-				int dwCookie;
-				m_ConnectionPoint.Advise(sink, out dwCookie);
-				sink.m_dwCookie = dwCookie;
+				m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
 				// The handler is stored alone on a fresh sink, so its delegate equals the handler,
 				// which is what remove_Parse matches on.
 				sink.m_ParseDelegate = (DTextParser_events_ParseEventHandler)System.Delegate.Combine(sink.m_ParseDelegate, handler);
