@@ -187,25 +187,20 @@ Public Class DotNetRequest
     ''' value. Any failure during the lookup returns "".
     ''' </summary>
     Private Function GetSvrVar_FromObject(ByVal VarName As String) As String
-        Dim ov As Object
-        Dim tmpObj As Object
+        Dim VarValue As Object
         Dim VT As Microsoft.VisualBasic.VariantType = VariantType.Error
-        Dim Result As String
 
         If VarName = "LOGON_USER" Then
             Return ""
         End If
 
         Try
-            tmpObj = m_request.ServerVariables(VarName)
-            If VarType(tmpObj) = vbObject Then
-                ov = tmpObj
-                If ov Is Nothing Then Return ""
-                Result = ov.Value(VT)
-                Return Result
+            VarValue = m_request.ServerVariables(VarName)
+            If VarType(VarValue) = vbObject Then
+                If VarValue Is Nothing Then Return ""
+                Return VarValue.Value(VT)
             Else
-                Result = tmpObj
-                Return Result
+                Return VarValue
             End If
         Catch
             Return ""
@@ -374,9 +369,7 @@ Public Class DotNetRequest
     End Sub
 
     Public Overrides Function MapPath(ByVal path As String) As String
-        Dim S As String
-        S = m_server.MapVirtualPath(path)
-        Return S
+        Return m_server.MapVirtualPath(path)
     End Function
 
     Public Overrides Sub CloseConnection()
@@ -400,15 +393,11 @@ Public Class DotNetRequest
     ''' Matches the virtual path "/" passed to CreateApplicationHost.
     ''' </summary>
     Public Overrides Function GetAppPath() As String
-        Dim S As String = "/"
-        Return S
+        Return "/"
     End Function
 
     Public Overrides Function GetAppPathTranslated() As String
-        Dim S As String
-
-        S = MyBase.GetAppPathTranslated
-        Return S
+        Return MyBase.GetAppPathTranslated
     End Function
 
     Public Overrides Function GetBytesRead() As Long
@@ -421,13 +410,9 @@ Public Class DotNetRequest
     End Function
 
     Public Overrides Function GetKnownRequestHeader(ByVal index As Integer) As String
-        Dim S As String
-
         ' Known header names map to server variables. For example, "User-Agent" becomes
         ' "HTTP_USER-AGENT", and GetSvrVar then replaces the dash.
-        S = HttpWorkerRequest.GetKnownRequestHeaderName(index)
-        S = GetSvrVar("HTTP_" & S.ToUpper)
-        Return S
+        Return GetSvrVar("HTTP_" & HttpWorkerRequest.GetKnownRequestHeaderName(index).ToUpper)
     End Function
 
     Public Overrides Function GetPathInfo() As String
@@ -436,14 +421,10 @@ Public Class DotNetRequest
     End Function
 
     Public Overrides Function GetPreloadedEntityBody() As Byte()
-        Dim S As String
-
         ' Always returns the entire body
-        S = m_request.Body
-
         ' The body string is converted with ASCII encoding, so any character above 127 arrives
         ' as "?".
-        Return Text.Encoding.ASCII.GetBytes(S)
+        Return Text.Encoding.ASCII.GetBytes(m_request.Body)
 
     End Function
 
@@ -464,10 +445,7 @@ Public Class DotNetRequest
     End Function
 
     Public Overrides Function GetServerVariable(ByVal name As String) As String
-        Dim S As String
-
-        S = GetSvrVar(name)
-        Return S
+        Return GetSvrVar(name)
     End Function
 
     Public Overrides Function IsSecure() As Boolean
@@ -477,38 +455,23 @@ Public Class DotNetRequest
     Public Overrides Function GetFilePathTranslated() As String
         ' The physical file comes from the server's DefaultResponseFile rather than from
         ' MapPath.
-        Dim S As String
-        S = m_request.DefaultResponseFile
-        Return S
+        Return m_request.DefaultResponseFile
     End Function
 
     Public Overrides Function GetRequestReason() As Integer
-
-        Dim i As Integer
-        i = MyBase.GetRequestReason
-        Return i
-
+        Return MyBase.GetRequestReason
     End Function
 
     Public Overrides Function GetServerName() As String
-        Dim S As String
-
-        S = MyBase.GetServerName
-        Return S
+        Return MyBase.GetServerName
     End Function
 
     Public Overrides Function GetUnknownRequestHeader(ByVal name As String) As String
-        Dim S As String
-
-        S = MyBase.GetUnknownRequestHeader(name)
-        Return S
+        Return MyBase.GetUnknownRequestHeader(name)
     End Function
 
     Public Overrides Function HeadersSent() As Boolean
-
-        Dim B As Boolean
-        B = MyBase.HeadersSent
-        Return B
+        Return MyBase.HeadersSent
     End Function
 
     Public Overrides Sub SendResponseFromFile(ByVal filename As String, ByVal offset As Long, ByVal length As Long)
