@@ -11,14 +11,14 @@ namespace Interop.WEBSvr2 {
     public interface IServer {
 
         /// <summary>
-        /// DISPID: 0x6000000a
+        /// DISPID: 0x6002000a
         /// </summary>
         [DispId(1610743818)]
         [return: MarshalAs(UnmanagedType.BStr)]
         string URLEncode([In()] [MarshalAs(UnmanagedType.BStr)] string EncodeString);
 
         /// <summary>
-        /// DISPID: 0x6000000d
+        /// DISPID: 0x6002000d
         /// </summary>
         [DispId(1610743821)]
         void SetCallback(
@@ -26,25 +26,25 @@ namespace Interop.WEBSvr2 {
             [In()] int CallbackParam);
 
         /// <summary>
-        /// DISPID: 0x60000006
+        /// DISPID: 0x60020006
         /// </summary>
         [DispId(1610743814)]
         bool StartServer();
 
         /// <summary>
-        /// DISPID: 0x60000007
+        /// DISPID: 0x60020007
         /// </summary>
         [DispId(1610743815)]
         bool StopServer();
 
         /// <summary>
-        /// DISPID: 0x60000017
+        /// DISPID: 0x60020017
         /// </summary>
         [DispId(1610743831)]
         bool InitComponent([In()] [MarshalAs(UnmanagedType.BStr)] string LicenseKey);
 
         /// <summary>
-        /// DISPID: 0x60000016
+        /// DISPID: 0x60020016
         /// </summary>
         [DispId(1610743830)]
         bool AddASPObject(
@@ -52,7 +52,7 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.IDispatch)] object ObjectInstance);
 
         /// <summary>
-        /// DISPID: 0x6000001a
+        /// DISPID: 0x6002001a
         /// </summary>
         [DispId(1610743834)]
         void ExecuteASPPage_FromFile(
@@ -61,7 +61,7 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.IDispatch)] object ResponseObject);
 
         /// <summary>
-        /// DISPID: 0x6000001c
+        /// DISPID: 0x6002001c
         /// </summary>
         [DispId(1610743836)]
         void SetIncludeCallback(
@@ -69,7 +69,7 @@ namespace Interop.WEBSvr2 {
             [In()] int CallbackParam);
 
         /// <summary>
-        /// DISPID: 0x60000020
+        /// DISPID: 0x60020020
         /// </summary>
         [DispId(1610743840)]
         bool InitSSL(
@@ -78,20 +78,20 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.BStr)] string PrivatePassword);
 
         /// <summary>
-        /// DISPID: 0x60000025
+        /// DISPID: 0x60020025
         /// </summary>
         [DispId(1610743845)]
         void SetEventHandler([In()] [MarshalAs(UnmanagedType.IDispatch)] object EventHandler);
 
         /// <summary>
-        /// DISPID: 0x60000000
+        /// DISPID: 0x60020000
         /// </summary>
         [DispId(1610743808)]
         [return: MarshalAs(UnmanagedType.BStr)]
         string MapVirtualPath([In()] [MarshalAs(UnmanagedType.BStr)] string InPath);
 
         /// <summary>
-        /// DISPID: 0x6000002b
+        /// DISPID: 0x6002002b
         /// </summary>
         [DispId(1610743851)]
         void AddVirtualDir(
@@ -99,7 +99,7 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.BStr)] string RealDir);
 
         /// <summary>
-        /// DISPID: 0x6000002e
+        /// DISPID: 0x6002002e
         /// </summary>
         [DispId(1610743854)]
         void SetThreadCallback(
@@ -107,32 +107,32 @@ namespace Interop.WEBSvr2 {
             [In()] int CallbackParam);
 
         /// <summary>
-        /// DISPID: 0x60000030
+        /// DISPID: 0x60020030
         /// </summary>
         [DispId(1610743856)]
         bool SaveConfig([In()] [MarshalAs(UnmanagedType.BStr)] string Location);
 
         /// <summary>
-        /// DISPID: 0x60000031
+        /// DISPID: 0x60020031
         /// </summary>
         [DispId(1610743857)]
         bool LoadConfig([In()] [MarshalAs(UnmanagedType.BStr)] string Location);
 
         /// <summary>
-        /// DISPID: 0x60000032
+        /// DISPID: 0x60020032
         /// </summary>
         [DispId(1610743858)]
         [return: MarshalAs(UnmanagedType.Interface)]
         Collection MIMETypes();
 
         /// <summary>
-        /// DISPID: 0x60000033
+        /// DISPID: 0x60020033
         /// </summary>
         [DispId(1610743859)]
         int Port { get; }
 
         /// <summary>
-        /// DISPID: 0x60000034
+        /// DISPID: 0x60020034
         /// </summary>
         [DispId(1610743860)]
         string DefaultDirectory { get; }
@@ -148,14 +148,14 @@ namespace Interop.WEBSvr2 {
     public interface ITextParser {
 
         /// <summary>
-        /// DISPID: 0x60000004
+        /// DISPID: 0x60020004
         /// </summary>
         [DispId(1610743812)]
         [return: MarshalAs(UnmanagedType.BStr)]
         string ParseFile([In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
 
         /// <summary>
-        /// DISPID: 0x60000005
+        /// DISPID: 0x60020005
         /// </summary>
         [DispId(1610743813)]
         [return: MarshalAs(UnmanagedType.BStr)]
@@ -196,7 +196,7 @@ namespace Interop.WEBSvr2 {
         public virtual extern System.Collections.IEnumerator GetEnumerator();
 
         /// <summary>
-        /// DISPID: 0x60000007
+        /// DISPID: 0x60020007
         /// </summary>
         [DispId(1610743815)]
         [return: MarshalAs(UnmanagedType.BStr)]
@@ -204,7 +204,7 @@ namespace Interop.WEBSvr2 {
             [In(), Optional()] [MarshalAs(UnmanagedType.Struct)] object Index);
 
         /// <summary>
-        /// DISPID: 0x60000007
+        /// DISPID: 0x60020007
         /// </summary>
         [DispId(1610743815)]
         public virtual extern void set_Key(
@@ -212,7 +212,7 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.BStr)] string outValue);
 
         /// <summary>
-        /// DISPID: 0x60000006
+        /// DISPID: 0x60020006
         /// </summary>
         [DispId(1610743814)]
         [return: MarshalAs(UnmanagedType.Struct)]
@@ -220,7 +220,7 @@ namespace Interop.WEBSvr2 {
             [In(), Optional()] [MarshalAs(UnmanagedType.Struct)] object Index);
 
         /// <summary>
-        /// DISPID: 0x60000006
+        /// DISPID: 0x60020006
         /// </summary>
         [DispId(1610743814)]
         public virtual extern void set_Item(
@@ -248,7 +248,7 @@ namespace Interop.WEBSvr2 {
     public class PNGCapturerClass : IPNGCapturer, PNGCapturer {
 
         /// <summary>
-        /// DISPID: 0x60000003
+        /// DISPID: 0x60020003
         /// </summary>
         [DispId(1610743811)]
         public virtual extern bool Init(
@@ -257,19 +257,19 @@ namespace Interop.WEBSvr2 {
             [In()] int PictHeight);
 
         /// <summary>
-        /// DISPID: 0x60000008
+        /// DISPID: 0x60020008
         /// </summary>
         [DispId(1610743816)]
         public virtual extern void ReleaseMemory();
 
         /// <summary>
-        /// DISPID: 0x60000009
+        /// DISPID: 0x60020009
         /// </summary>
         [DispId(1610743817)]
         public virtual extern bool Form2PNG([In()] int WindowHandle);
 
         /// <summary>
-        /// DISPID: 0x6000000a
+        /// DISPID: 0x6002000a
         /// </summary>
         [DispId(1610743818)]
         public virtual extern void RefreshInvisibleControl(
@@ -280,13 +280,13 @@ namespace Interop.WEBSvr2 {
             [In()] int ParentHeight);
 
         /// <summary>
-        /// DISPID: 0x6000000c
+        /// DISPID: 0x6002000c
         /// </summary>
         [DispId(1610743820)]
         public virtual extern bool MemDC2PNG();
 
         /// <summary>
-        /// DISPID: 0x6000000f
+        /// DISPID: 0x6002000f
         /// </summary>
         [DispId(1610743823)]
         public virtual extern bool Pct2Png([In()] [MarshalAs(UnmanagedType.IDispatch)] object Pict);
@@ -311,45 +311,45 @@ namespace Interop.WEBSvr2 {
     public class RequestClass : IRequest, Request {
 
         /// <summary>
-        /// DISPID: 0x60000016
+        /// DISPID: 0x60020016
         /// </summary>
         [DispId(1610743830)]
         [return: MarshalAs(UnmanagedType.Struct)]
         public virtual extern object BinaryRead([In()] int Count);
 
         /// <summary>
-        /// DISPID: 0x6000001b
+        /// DISPID: 0x6002001b
         /// </summary>
         [DispId(1610743835)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string MapPath([In()] [MarshalAs(UnmanagedType.BStr)] string InPath);
 
         /// <summary>
-        /// DISPID: 0x6000001c
+        /// DISPID: 0x6002001c
         /// </summary>
         [DispId(1610743836)]
         public virtual extern string RequestType { get; }
 
         /// <summary>
-        /// DISPID: 0x6000001d
+        /// DISPID: 0x6002001d
         /// </summary>
         [DispId(1610743837)]
         public virtual extern string RequestPage { get; }
 
         /// <summary>
-        /// DISPID: 0x6000001e
+        /// DISPID: 0x6002001e
         /// </summary>
         [DispId(1610743838)]
         public virtual extern string Body { get; }
 
         /// <summary>
-        /// DISPID: 0x6000001f
+        /// DISPID: 0x6002001f
         /// </summary>
         [DispId(1610743839)]
         public virtual extern string DefaultResponseFile { get; }
 
         /// <summary>
-        /// DISPID: 0x60000020
+        /// DISPID: 0x60020020
         /// </summary>
         [DispId(1610743840)]
         [return: MarshalAs(UnmanagedType.Struct)]
@@ -382,31 +382,31 @@ namespace Interop.WEBSvr2 {
         public virtual extern void Write([In()] [MarshalAs(UnmanagedType.Struct)] object Content);
 
         /// <summary>
-        /// DISPID: 0x60000001
+        /// DISPID: 0x60020001
         /// </summary>
         [DispId(1610743809)]
         public virtual extern void WriteFile([In()] [MarshalAs(UnmanagedType.BStr)] string FileName);
 
         /// <summary>
-        /// DISPID: 0x60000002
+        /// DISPID: 0x60020002
         /// </summary>
         [DispId(1610743810)]
         public virtual extern void Flush();
 
         /// <summary>
-        /// DISPID: 0x60000003
+        /// DISPID: 0x60020003
         /// </summary>
         [DispId(1610743811)]
         public virtual extern void WriteImageFile([In()] [MarshalAs(UnmanagedType.BStr)] string ImageFileName);
 
         /// <summary>
-        /// DISPID: 0x6000000e
+        /// DISPID: 0x6002000e
         /// </summary>
         [DispId(1610743822)]
         public virtual extern void Redirect([In()] [MarshalAs(UnmanagedType.BStr)] string NewPage);
 
         /// <summary>
-        /// DISPID: 0x6000000f
+        /// DISPID: 0x6002000f
         /// </summary>
         [DispId(1610743823)]
         public virtual extern void WriteMemBytes(
@@ -414,7 +414,7 @@ namespace Interop.WEBSvr2 {
             [In()] int MemorySize);
 
         /// <summary>
-        /// DISPID: 0x60000011
+        /// DISPID: 0x60020011
         /// </summary>
         [DispId(1610743825)]
         public virtual extern void AddCookie(
@@ -425,7 +425,7 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.BStr)] string Domain);
 
         /// <summary>
-        /// DISPID: 0x60000020
+        /// DISPID: 0x60020020
         /// </summary>
         [DispId(1610743840)]
         public virtual extern void AddHeader(
@@ -433,31 +433,31 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.BStr)] string Value);
 
         /// <summary>
-        /// DISPID: 0x60000014
+        /// DISPID: 0x60020014
         /// </summary>
         [DispId(1610743828)]
         public virtual extern void AppendToLog([In()] [MarshalAs(UnmanagedType.BStr)] string Data);
 
         /// <summary>
-        /// DISPID: 0x60000021
+        /// DISPID: 0x60020021
         /// </summary>
         [DispId(1610743841)]
         public virtual extern void BinaryWrite([In()] [MarshalAs(UnmanagedType.Struct)] object Data);
 
         /// <summary>
-        /// DISPID: 0x60000016
+        /// DISPID: 0x60020016
         /// </summary>
         [DispId(1610743830)]
         public virtual extern void Clear();
 
         /// <summary>
-        /// DISPID: 0x60000017
+        /// DISPID: 0x60020017
         /// </summary>
         [DispId(1610743831)]
         public virtual extern void End();
 
         /// <summary>
-        /// DISPID: 0x60000026
+        /// DISPID: 0x60020026
         /// </summary>
         [DispId(1610743846)]
         public virtual extern void WritePart(
@@ -465,7 +465,7 @@ namespace Interop.WEBSvr2 {
             [In()] int EndIndex);
 
         /// <summary>
-        /// DISPID: 0x60000028
+        /// DISPID: 0x60020028
         /// </summary>
         [DispId(1610743848)]
         public virtual extern void WriteFileEx(
@@ -474,7 +474,7 @@ namespace Interop.WEBSvr2 {
             [In()] int Length);
 
         /// <summary>
-        /// DISPID: 0x60000029
+        /// DISPID: 0x60020029
         /// </summary>
         [DispId(1610743849)]
         public virtual extern void WriteEx(
@@ -482,37 +482,37 @@ namespace Interop.WEBSvr2 {
             [In()] int MaxLen);
 
         /// <summary>
-        /// DISPID: 0x6000002a
+        /// DISPID: 0x6002002a
         /// </summary>
         [DispId(1610743850)]
         public virtual extern void ReserveSpace([In()] int ResponseSpace);
 
         /// <summary>
-        /// DISPID: 0x6000002b
+        /// DISPID: 0x6002002b
         /// </summary>
         [DispId(1610743851)]
         public virtual extern short Code { get; set; }
 
         /// <summary>
-        /// DISPID: 0x6000002c
+        /// DISPID: 0x6002002c
         /// </summary>
         [DispId(1610743852)]
         public virtual extern string ContentType { get; set; }
 
         /// <summary>
-        /// DISPID: 0x6000002d
+        /// DISPID: 0x6002002d
         /// </summary>
         [DispId(1610743853)]
         public virtual extern string CacheControl { get; set; }
 
         /// <summary>
-        /// DISPID: 0x6000002e
+        /// DISPID: 0x6002002e
         /// </summary>
         [DispId(1610743854)]
         public virtual extern bool KeepConnection { get; set; }
 
         /// <summary>
-        /// DISPID: 0x6000002f
+        /// DISPID: 0x6002002f
         /// </summary>
         [DispId(1610743855)]
         public virtual extern bool CancelDefaultProcessing { get; set; }
@@ -538,14 +538,14 @@ namespace Interop.WEBSvr2 {
     public class ServerClass : IServer, Server, DServer_events_Event {
 
         /// <summary>
-        /// DISPID: 0x6000000a
+        /// DISPID: 0x6002000a
         /// </summary>
         [DispId(1610743818)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string URLEncode([In()] [MarshalAs(UnmanagedType.BStr)] string EncodeString);
 
         /// <summary>
-        /// DISPID: 0x6000000d
+        /// DISPID: 0x6002000d
         /// </summary>
         [DispId(1610743821)]
         public virtual extern void SetCallback(
@@ -553,25 +553,25 @@ namespace Interop.WEBSvr2 {
             [In()] int CallbackParam);
 
         /// <summary>
-        /// DISPID: 0x60000006
+        /// DISPID: 0x60020006
         /// </summary>
         [DispId(1610743814)]
         public virtual extern bool StartServer();
 
         /// <summary>
-        /// DISPID: 0x60000007
+        /// DISPID: 0x60020007
         /// </summary>
         [DispId(1610743815)]
         public virtual extern bool StopServer();
 
         /// <summary>
-        /// DISPID: 0x60000017
+        /// DISPID: 0x60020017
         /// </summary>
         [DispId(1610743831)]
         public virtual extern bool InitComponent([In()] [MarshalAs(UnmanagedType.BStr)] string LicenseKey);
 
         /// <summary>
-        /// DISPID: 0x60000016
+        /// DISPID: 0x60020016
         /// </summary>
         [DispId(1610743830)]
         public virtual extern bool AddASPObject(
@@ -579,7 +579,7 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.IDispatch)] object ObjectInstance);
 
         /// <summary>
-        /// DISPID: 0x6000001a
+        /// DISPID: 0x6002001a
         /// </summary>
         [DispId(1610743834)]
         public virtual extern void ExecuteASPPage_FromFile(
@@ -588,7 +588,7 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.IDispatch)] object ResponseObject);
 
         /// <summary>
-        /// DISPID: 0x6000001c
+        /// DISPID: 0x6002001c
         /// </summary>
         [DispId(1610743836)]
         public virtual extern void SetIncludeCallback(
@@ -596,7 +596,7 @@ namespace Interop.WEBSvr2 {
             [In()] int CallbackParam);
 
         /// <summary>
-        /// DISPID: 0x60000020
+        /// DISPID: 0x60020020
         /// </summary>
         [DispId(1610743840)]
         public virtual extern bool InitSSL(
@@ -605,20 +605,20 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.BStr)] string PrivatePassword);
 
         /// <summary>
-        /// DISPID: 0x60000025
+        /// DISPID: 0x60020025
         /// </summary>
         [DispId(1610743845)]
         public virtual extern void SetEventHandler([In()] [MarshalAs(UnmanagedType.IDispatch)] object EventHandler);
 
         /// <summary>
-        /// DISPID: 0x60000000
+        /// DISPID: 0x60020000
         /// </summary>
         [DispId(1610743808)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string MapVirtualPath([In()] [MarshalAs(UnmanagedType.BStr)] string InPath);
 
         /// <summary>
-        /// DISPID: 0x6000002b
+        /// DISPID: 0x6002002b
         /// </summary>
         [DispId(1610743851)]
         public virtual extern void AddVirtualDir(
@@ -626,7 +626,7 @@ namespace Interop.WEBSvr2 {
             [In()] [MarshalAs(UnmanagedType.BStr)] string RealDir);
 
         /// <summary>
-        /// DISPID: 0x6000002e
+        /// DISPID: 0x6002002e
         /// </summary>
         [DispId(1610743854)]
         public virtual extern void SetThreadCallback(
@@ -634,32 +634,32 @@ namespace Interop.WEBSvr2 {
             [In()] int CallbackParam);
 
         /// <summary>
-        /// DISPID: 0x60000030
+        /// DISPID: 0x60020030
         /// </summary>
         [DispId(1610743856)]
         public virtual extern bool SaveConfig([In()] [MarshalAs(UnmanagedType.BStr)] string Location);
 
         /// <summary>
-        /// DISPID: 0x60000031
+        /// DISPID: 0x60020031
         /// </summary>
         [DispId(1610743857)]
         public virtual extern bool LoadConfig([In()] [MarshalAs(UnmanagedType.BStr)] string Location);
 
         /// <summary>
-        /// DISPID: 0x60000032
+        /// DISPID: 0x60020032
         /// </summary>
         [DispId(1610743858)]
         [return: MarshalAs(UnmanagedType.Interface)]
         public virtual extern Collection MIMETypes();
 
         /// <summary>
-        /// DISPID: 0x60000033
+        /// DISPID: 0x60020033
         /// </summary>
         [DispId(1610743859)]
         public virtual extern int Port { get; }
 
         /// <summary>
-        /// DISPID: 0x60000034
+        /// DISPID: 0x60020034
         /// </summary>
         [DispId(1610743860)]
         public virtual extern string DefaultDirectory { get; }
